@@ -67,18 +67,15 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(ByVal value As Integer)
                 _grid.Rows.Clear()
-                If value > 1 Then _grid.Rows.Add(value - 1)
+                For row As Integer = 2 To value
+                    Add()
+                Next
             End Set
         End Property
 
+        ' Kept only: Mono's DataGridView draws no text in rows as low as the designer's, so its
+        ' rows keep their own height
         Public Property DefaultSize() As Integer
-            Get
-                Return _grid.RowTemplate.Height
-            End Get
-            Set(ByVal value As Integer)
-                _grid.RowTemplate.Height = value
-            End Set
-        End Property
 
         Public Function Add() As Row
             Return New Row(_grid.Rows(_grid.Rows.Add()))
