@@ -99,10 +99,10 @@ Public Class GedRetourWebTests
 
     <Test>
     Public Sub SearchRefusesEmptyInvalidAndUnknownTickets()
-        For Each ticket As String In {"", "12a", "999999"}
+        Dim refusals As New Dictionary(Of String, String) From {{"", "La référence de la vente est obligatoire"}, {"12a", "Format de référence ticket invalide"}, {"999999", "Numéro de ticket invalide"}}
+        For Each refusal As KeyValuePair(Of String, String) In refusals
             Dim form As frmMain = Nothing
-            Dim shown As List(Of String) = Messages(Sub() form = Search(ticket))
-            Assert.AreEqual(1, shown.Count, ticket)
+            Assert.AreEqual({refusal.Value}, Messages(Sub() form = Search(refusal.Key)))
             Assert.AreEqual(1, form.fgArtList.Rows.Count)
             form.Dispose()
         Next
@@ -136,6 +136,17 @@ Public Class GedRetourWebTests
             Assert.AreEqual({"Le nom du client est obligatoire"}, Prepare(form, "", 1))
             form.fgArtList(1, 2) = 5
             Assert.AreEqual({"Une des quantités est supérieure à la quantité achetée"}, Prepare(form, "MARTIN", 1))
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub PrepareAsksToRetryWhenTheReferenceIsTaken()
+        Dim start As DateTime = Now
+        For second As Integer = 0 To 5
+            Scalar("INSERT INTO [dbo].[MS_RetourWeb] ([idTicket], [CodeClient], [DateRetour], [RefColis], [total]) VALUES (0, 'X', '2000-01-01', @value, 0)", String.Format("W{0:yyyyMMddss}/1001", start.AddSeconds(second)))
+        Next
+        Using form As frmMain = Search("1001")
+            Assert.AreEqual({"Erreur interne. Veuillez réessayer ..."}, Prepare(form, "BERNARD", 1))
         End Using
     End Sub
 
