@@ -13,10 +13,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ' Columns as Caption|Type|Editable, separated by ";"
-        Public Property ColumnInfo() As String
-            Get
-                Return String.Join(";", From column As DataGridViewColumn In Columns Select String.Join("|", column.HeaderText, column.ValueType.Name, Not column.ReadOnly))
-            End Get
+        Public WriteOnly Property ColumnInfo() As String
             Set(ByVal value As String)
                 Columns.Clear()
                 For Each info As String In value.Split(";"c)

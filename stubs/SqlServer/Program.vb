@@ -217,7 +217,7 @@ Class Session
                 _out.Write(0)
             End If
             WriteDone(If(rpc, DONEPROC, DONE), 0, 0, 0)
-        Catch ex As Exception When TypeOf ex Is NpgsqlException OrElse TypeOf ex Is InvalidOperationException
+        Catch ex As Exception
             ErrorToken(50000, ex.Message)
             WriteDone(If(rpc, DONEPROC, DONE), 2, 0, 0)
         End Try
