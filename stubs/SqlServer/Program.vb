@@ -226,9 +226,10 @@ Class Session
     Private Function WriteRows(ByVal reader As NpgsqlDataReader) As Long
         Dim types(reader.FieldCount - 1) As TypeCode
         Dim scales(reader.FieldCount - 1) As Byte
+        Dim schema = reader.GetColumnSchema()
         For i As Integer = 0 To types.Length - 1
             types(i) = Type.GetTypeCode(reader.GetFieldType(i))
-            scales(i) = CByte(If(reader.GetColumnSchema()(i).NumericScale, 4))
+            scales(i) = CByte(If(schema(i).NumericScale, 4))
         Next
         WriteColumns(Enumerable.Range(0, types.Length).Select(AddressOf reader.GetName).ToArray, types, scales)
         Dim rows As Long = 0
