@@ -174,12 +174,19 @@ Public Class frmMain
 
         ' Mettre à jour ANAPRO
         Dim idAnapro As Integer = newRetour.id
-        Dim request As String = String.Format(My.Resources.ANAPRO, idAnapro)
-        Dim xmlData As String = GetXMLStringFromBase(request)
-        Dim newFileName As String = SaveANAPRO(xmlData)
+        Dim newFileName As String
+        Try
+            Dim request As String = String.Format(My.Resources.ANAPRO, idAnapro)
+            Dim xmlData As String = GetXMLStringFromBase(request)
+            newFileName = SaveANAPRO(xmlData)
 
-        ' Compression
-        newFileName = CompressFile(newFileName)
+            ' Compression
+            newFileName = CompressFile(newFileName)
+        Catch ex As Exception
+            DeleteRetour(db, newRetour)
+            MessageBox.Show("Erreur de création du fichier ANAPRO:" & ex.Message)
+            Exit Sub
+        End Try
 
         ' Envoyer le fichier sur l'ftp
         Try
@@ -227,7 +234,7 @@ Public Class frmMain
                     Return str.ToString
 
                 Catch ex As Exception
-                    Return ""
+                    Throw
                 End Try
             End Using
         End Using

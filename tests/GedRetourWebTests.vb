@@ -151,9 +151,13 @@ Public Class GedRetourWebTests
     End Sub
 
     <Test>
-    Public Sub FailedSendRemovesTheReturn()
-        Global.GedRetourWeb.My.MySettings.Default.FTPHost = "localhost:2122"
+    Public Sub FailedFileOrSendRemovesTheReturn()
+        Directory.Delete(Path.Combine(DataDirectory, "IN"), True)
         Using form As frmMain = Search("1003")
+            StringAssert.StartsWith("Erreur de création du fichier ANAPRO", Prepare(form, "DURAND", 1).Single)
+            Assert.AreEqual(0, Scalar("SELECT COUNT(*) FROM [dbo].[MS_RetourWeb] WHERE [idTicket] = @value", 1003))
+            Directory.CreateDirectory(Path.Combine(DataDirectory, "IN"))
+            Global.GedRetourWeb.My.MySettings.Default.FTPHost = "localhost:2122"
             StringAssert.StartsWith("Erreur d'envoi du fichier sur le site FTP", Prepare(form, "DURAND", 1).Single)
             Assert.AreEqual(0, Scalar("SELECT COUNT(*) FROM [dbo].[MS_RetourWeb] WHERE [idTicket] = @value", 1003))
             Global.GedRetourWeb.My.MySettings.Default.FTPHost = "localhost:2121"
