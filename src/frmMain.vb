@@ -1,7 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
 Imports System.Data.SqlClient
-Imports System.Data.Linq.SqlClient
 Imports System.Text
 
 Public Class frmMain
@@ -99,12 +98,12 @@ Public Class frmMain
 
         ' Verifier qu'au moins un article est sélectionné
         Dim sel As Boolean = False
-        Dim existe As Boolean = False
+        Dim qteSuperieure As Boolean = False
         For Idx As Integer = 1 To fgArtList.Rows.Count - 1
             If fgArtList.Item(Idx, colDef.sel) Then
                 sel = True
                 If CInt(fgArtList.Item(Idx, colDef.qte)) > CInt(fgArtList.Item(Idx, colDef.qteInit)) Then
-                    existe = True
+                    qteSuperieure = True
                 End If
             End If
         Next
@@ -112,7 +111,7 @@ Public Class frmMain
             MessageBox.Show("Vous devez sélectionner au moins un article retourné")
             Exit Sub
         End If
-        If existe Then
+        If qteSuperieure Then
             MessageBox.Show("Une des quantités est supérieure à la quantité achetée")
             Exit Sub
         End If
@@ -124,8 +123,8 @@ Public Class frmMain
             If fgArtList.Item(Idx, colDef.sel) Then
                 ' An article found in any earlier return of this ticket blocks the whole return,
                 ' whatever its quantity.
-                existing = db.MS_RetourWebDetails.Where(Function(line As MS_RetourWebDetail) line.MS_RetourWeb.idTicket = idTicket And line.idArt = CLng(fgArtList.Item(Idx, colDef.code))).Select(Function(line) line).FirstOrDefault
-                If Not (existing Is Nothing) Then
+                existing = db.MS_RetourWebDetails.Where(Function(line As MS_RetourWebDetail) line.MS_RetourWeb.idTicket = idTicket And line.idArt = CLng(fgArtList.Item(Idx, colDef.code))).FirstOrDefault
+                If existing IsNot Nothing Then
                     MessageBox.Show("Une référence existe déjà pour ce retour: " & existing.MS_RetourWeb.RefColis)
                     Exit Sub
                 End If
@@ -153,7 +152,7 @@ Public Class frmMain
                 ligne.idArt = CInt(fgArtList.Item(Idx, colDef.code))
                 ligne.montant = CDec(fgArtList.Item(Idx, colDef.prix))
                 ligne.qtt = CInt(fgArtList.Item(Idx, colDef.qte))
-                total += (CDec(fgArtList.Item(Idx, colDef.prix)) * CInt(fgArtList.Item(Idx, colDef.qte)))
+                total += CDec(fgArtList.Item(Idx, colDef.prix)) * CInt(fgArtList.Item(Idx, colDef.qte))
             End If
         Next
         newRetour.total = total
@@ -173,10 +172,9 @@ Public Class frmMain
         End Try
 
         ' Mettre à jour ANAPRO
-        Dim idAnapro As Integer = newRetour.id
         Dim newFileName As String
         Try
-            Dim request As String = String.Format(My.Resources.ANAPRO, idAnapro)
+            Dim request As String = String.Format(My.Resources.ANAPRO, newRetour.id)
             Dim xmlData As String = GetXMLStringFromBase(request)
             newFileName = SaveANAPRO(xmlData)
 
@@ -220,22 +218,17 @@ Public Class frmMain
         Using connect As SqlConnection = New SqlConnection(Utils.cxString)
             connect.Open()
             Using command As SqlCommand = New SqlCommand(request, connect)
-                Try
-                    Dim str As New StringBuilder("")
-                    Dim xmlread As System.Xml.XmlReader = command.ExecuteXmlReader()
-                    xmlread.Read()
-                    ' ReadOuterXml moves on to the next sibling, so each pass appends one
-                    ' top-level element until the reader reaches the end.
-                    While (xmlread.ReadState <> System.Xml.ReadState.EndOfFile)
-                        str.Append(xmlread.ReadOuterXml)
-                    End While
+                Dim str As New StringBuilder
+                Dim xmlread As System.Xml.XmlReader = command.ExecuteXmlReader()
+                xmlread.Read()
+                ' ReadOuterXml moves on to the next sibling, so each pass appends one
+                ' top-level element until the reader reaches the end.
+                While xmlread.ReadState <> System.Xml.ReadState.EndOfFile
+                    str.Append(xmlread.ReadOuterXml)
+                End While
 
-                    xmlread.Close()
-                    Return str.ToString
-
-                Catch ex As Exception
-                    Throw
-                End Try
+                xmlread.Close()
+                Return str.ToString
             End Using
         End Using
     End Function
@@ -244,7 +237,7 @@ Public Class frmMain
         Dim fileName As String = GetFileName("ANAPRO")
         ' The first write replaces any existing file. The next two append the rows and the closing
         ' root tag.
-        My.Computer.FileSystem.WriteAllText(fileName, (("<?xml version=""1.0"" encoding=""utf-8""?>") & ControlChars.CrLf & "<AttenduApprovisionnement>" & ControlChars.CrLf), False)
+        My.Computer.FileSystem.WriteAllText(fileName, "<?xml version=""1.0"" encoding=""utf-8""?>" & ControlChars.CrLf & "<AttenduApprovisionnement>" & ControlChars.CrLf, False)
         My.Computer.FileSystem.WriteAllText(fileName, content, True)
         My.Computer.FileSystem.WriteAllText(fileName, ControlChars.CrLf & "</AttenduApprovisionnement>", True)
         Return fileName
@@ -262,7 +255,7 @@ Public Class frmMain
             zip.Close()
         End Using
         My.Computer.FileSystem.DeleteFile(fileName)
-        Return (fileName & ".zip")
+        Return fileName & ".zip"
     End Function
 
 
