@@ -35,7 +35,7 @@ Public Class frmOptions
 
 
     Private Sub btBrowseDataDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBrowseDataDir.Click
-        If (tbDataDir.Text.Length > 0) Then
+        If tbDataDir.Text.Length > 0 Then
             FolderBrowserDialog1.SelectedPath = tbDataDir.Text
         Else
             ' With no path given, the dialog opens at RootFolder.
@@ -67,8 +67,7 @@ Public Class frmOptions
 
     Private Function CheckFTPConnection() As Boolean
         Try
-            Dim client As FTPclient
-            client = New FTPclient(My.Settings.FTPHost, My.Settings.FTPUser, My.Settings.FTPPassword)
+            Dim client As New FTPclient(My.Settings.FTPHost, My.Settings.FTPUser, My.Settings.FTPPassword)
             ' The listing is only a connectivity test. Any exception counts as failure.
             client.ListDirectory("")
             Return True
@@ -80,13 +79,13 @@ Public Class frmOptions
     End Function
 
     Private Sub btCheckServerConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCheckServerConnection.Click
-        If (CheckServerConnection()) Then
+        If CheckServerConnection() Then
             MessageBox.Show("Connexion OK")
         End If
     End Sub
 
     Private Sub btCheckFTPConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCheckFTPConnection.Click
-        If (CheckFTPConnection()) Then
+        If CheckFTPConnection() Then
             MessageBox.Show("Connexion OK")
         End If
     End Sub
